@@ -1,0 +1,62 @@
+using System;
+using System.Runtime.InteropServices;
+
+namespace Eltelix.PIA.RE7.WELSANOR {
+    /// <summary>
+    ///  A user-defined event handler; defined for each event the control 
+    ///  exposes.
+    /// </summary>
+    /// 
+    /// <dev>
+    ///  Each callback can be hooked up to a delegate if the client
+    ///  wants to sink the event with a named function instead of a COM
+    ///  IDispatch interface.  A delegate is stored for each event and is
+    ///  set by the custom add_XXX method.  The callback then calls this
+    ///  delegate, supplying parameters received from the dispinterface.
+    ///  For events with dynamically added->removed delegates - null is checked
+    ///  automatically.
+    /// </dev>
+    #pragma warning disable 1591
+    [ComVisible(false)]
+    public delegate void __CRelationSearchForm_UpdateSpouseInfoEventHandler(System.Boolean FeculateAge);
+    #pragma warning restore 1591
+
+    /// <remarks>
+    ///	Exposes all the events a cooperative sink can receive from this control
+    /// </remarks>
+    #pragma warning disable 1591
+    [ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FHidden)]
+    public sealed class __CRelationSearchForm_SinkHelper : __CRelationSearchForm {
+        /// <summary>
+        /// Set by add_UpdateSpouseInfo once Advise has returned; while it is null, callbacks do
+        /// nothing.
+        /// </summary>
+        public __CRelationSearchForm_UpdateSpouseInfoEventHandler m_UpdateSpouseInfoDelegate;
+
+        /// <summary>
+        /// Cookie handed out by Advise and later given to Unadvise to detach this helper; 0 before
+        /// that.
+        /// </summary>
+        public int m_dwCookie;
+
+        /// <summary>
+        /// Invoked through the event interface; FeculateAge goes to the handler unchanged.
+        /// </summary>
+        public void UpdateSpouseInfo(System.Boolean FeculateAge)
+        {
+            if (m_UpdateSpouseInfoDelegate != null)
+                m_UpdateSpouseInfoDelegate(FeculateAge);
+        }
+
+
+
+        internal __CRelationSearchForm_SinkHelper()
+        {
+            m_dwCookie = 0;
+            m_UpdateSpouseInfoDelegate = null;
+        }
+
+
+    }
+    #pragma warning restore 1591
+}
