@@ -104,5 +104,29 @@ namespace Eltelix.PIA.RE7.WELSANOR
 
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void SetInterfaceSafetyOptions([In] int riid, [In] int dwOptionsSetMask, [In] int dwEnabledOptions);
+
+		/// <summary>
+		/// The __COrgToIndForm_Event accessors; the runtime hands them to __COrgToIndForm_EventProvider.
+		/// </summary>
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_AddCreatedConstituent([In] __COrgToIndForm_AddCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_AddCreatedConstituent([In] __COrgToIndForm_AddCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RemoveCreatedConstituent([In] __COrgToIndForm_RemoveCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RemoveCreatedConstituent([In] __COrgToIndForm_RemoveCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_AddDeletedConstituent([In] __COrgToIndForm_AddDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_AddDeletedConstituent([In] __COrgToIndForm_AddDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RemoveDeletedConstituent([In] __COrgToIndForm_RemoveDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RemoveDeletedConstituent([In] __COrgToIndForm_RemoveDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RelationFormSaved([In] __COrgToIndForm_RelationFormSavedEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RelationFormSaved([In] __COrgToIndForm_RelationFormSavedEventHandler handler);
 	}
 }

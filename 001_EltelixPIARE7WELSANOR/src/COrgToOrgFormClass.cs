@@ -80,5 +80,29 @@ namespace Eltelix.PIA.RE7.WELSANOR
 
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		public virtual extern void SetInterfaceSafetyOptions([In] int riid, [In] int dwOptionsSetMask, [In] int dwEnabledOptions);
+
+		/// <summary>
+		/// The __COrgToOrgForm_Event accessors; the runtime hands them to __COrgToOrgForm_EventProvider.
+		/// </summary>
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_AddCreatedConstituent([In] __COrgToOrgForm_AddCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_AddCreatedConstituent([In] __COrgToOrgForm_AddCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RemoveCreatedConstituent([In] __COrgToOrgForm_RemoveCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RemoveCreatedConstituent([In] __COrgToOrgForm_RemoveCreatedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_AddDeletedConstituent([In] __COrgToOrgForm_AddDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_AddDeletedConstituent([In] __COrgToOrgForm_AddDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RemoveDeletedConstituent([In] __COrgToOrgForm_RemoveDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RemoveDeletedConstituent([In] __COrgToOrgForm_RemoveDeletedConstituentEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void add_RelationFormSaved([In] __COrgToOrgForm_RelationFormSavedEventHandler handler);
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		public virtual extern void remove_RelationFormSaved([In] __COrgToOrgForm_RelationFormSavedEventHandler handler);
 	}
 }

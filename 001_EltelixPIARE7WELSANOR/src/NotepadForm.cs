@@ -47,7 +47,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 	/// <summary>
 	/// __CNotepadForm_Event event provider class
 	/// </summary>
-	internal sealed class __CNotepadForm_EventProvider : __CNotepadForm_Event,  IDisposable
+	internal sealed partial class __CNotepadForm_EventProvider : __CNotepadForm_Event,  IDisposable
 	{
 		#region Methods 
 		private void  Init()
@@ -127,7 +127,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 		// Call Finalize to dispose the class
 		public void Dispose()
 		{
-			Finalize();
+			typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
 			GC.SuppressFinalize(this);
 		}
 		#endregion

@@ -107,7 +107,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 	/// <summary>
 	/// __RaisersEdgeRecord_Event event provider class
 	/// </summary>
-	internal sealed class __RaisersEdgeRecord_EventProvider : __RaisersEdgeRecord_Event,  IDisposable
+	internal sealed partial class __RaisersEdgeRecord_EventProvider : __RaisersEdgeRecord_Event,  IDisposable
 	{	
 		#region Methods 
 		/// <summary>
@@ -484,7 +484,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 		// Call Finalize to dispose the class
 		public void Dispose()
 		{
-			Finalize();
+			typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
 			GC.SuppressFinalize(this);
 		}
 		#endregion
@@ -497,4 +497,62 @@ namespace Eltelix.PIA.RE7.WELSANOR
 		#endregion
 	}
 	#endregion
+}
+
+namespace Eltelix.PIA.RE7.WELSANOR
+{
+    [ComImport, Guid("27D87617-0724-11D4-BE1A-00C04F20D2DD"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType((short)4112)]
+    public interface __RaisersEdgeRecord
+    {
+        [DispId(1)]
+        void BeforeOpen([In, Out, MarshalAs(UnmanagedType.Struct)] ref object iID);
+        [DispId(2)]
+        void BeforeSave([In, Out, MarshalAs(UnmanagedType.Struct)] ref object iID, [In, Out] ref bool bSuccess);
+        [DispId(3)]
+        void AfterSave([In, Out, MarshalAs(UnmanagedType.Struct)] ref object iID);
+        [DispId(4)]
+        void BeforeDelete([In, Out, MarshalAs(UnmanagedType.Struct)] ref object iID, [In, Out] ref bool bSuccess);
+        [DispId(5)]
+        void CloseRecord();
+        [DispId(6)]
+        void AfterDelete([In] int iID, [In, MarshalAs(UnmanagedType.BStr)] string bstrIndDefSets);
+    }
+
+    [ComVisible(false), ComEventInterface(typeof(__RaisersEdgeRecord), typeof(__RaisersEdgeRecord_EventProvider)), TypeLibType((short)16)]
+    public interface __RaisersEdgeRecord_Event
+    {
+        void add_BeforeOpen(__RaisersEdgeRecord_BeforeOpenEventHandler handler);
+        void remove_BeforeOpen(__RaisersEdgeRecord_BeforeOpenEventHandler handler);
+        void add_BeforeSave(__RaisersEdgeRecord_BeforeSaveEventHandler handler);
+        void remove_BeforeSave(__RaisersEdgeRecord_BeforeSaveEventHandler handler);
+        void add_AfterSave(__RaisersEdgeRecord_AfterSaveEventHandler handler);
+        void remove_AfterSave(__RaisersEdgeRecord_AfterSaveEventHandler handler);
+        void add_BeforeDelete(__RaisersEdgeRecord_BeforeDeleteEventHandler handler);
+        void remove_BeforeDelete(__RaisersEdgeRecord_BeforeDeleteEventHandler handler);
+        void add_CloseRecord(__RaisersEdgeRecord_CloseRecordEventHandler handler);
+        void remove_CloseRecord(__RaisersEdgeRecord_CloseRecordEventHandler handler);
+        void add_AfterDelete(__RaisersEdgeRecord_AfterDeleteEventHandler handler);
+        void remove_AfterDelete(__RaisersEdgeRecord_AfterDeleteEventHandler handler);
+    }
+
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_BeforeOpenEventHandler(ref object iID);
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_BeforeSaveEventHandler(ref object iID, ref bool bSuccess);
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_AfterSaveEventHandler(ref object iID);
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_BeforeDeleteEventHandler(ref object iID, ref bool bSuccess);
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_CloseRecordEventHandler();
+    [ComVisible(false)]
+    public delegate void __RaisersEdgeRecord_AfterDeleteEventHandler(int iID, string bstrIndDefSets);
+
+    internal sealed partial class __RaisersEdgeRecord_EventProvider
+    {
+        ~__RaisersEdgeRecord_EventProvider()
+        {
+            EventProviderRelease.Release(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, helper => ((__RaisersEdgeRecord_SinkHelper)helper).m_dwCookie);
+        }
+    }
 }

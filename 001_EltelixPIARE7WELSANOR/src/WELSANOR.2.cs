@@ -395,7 +395,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
         {
             // Runs the cleanup now, then suppresses finalization so it does not run again on the
             // finalizer thread.
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
 
@@ -801,7 +801,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
         /// </summary>
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
 
@@ -1027,7 +1027,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
         /// </summary>
         public void Dispose()
         {
-            Finalize();
+            typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }
 

@@ -9,7 +9,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 	/// <summary>
 	/// Provides the connection point functionality for component classes that implement outgoing interfaces 
 	/// </summary>
-	internal sealed class __COrgToIndForm_EventProvider: __COrgToIndForm_Event,IDisposable
+	internal sealed partial class __COrgToIndForm_EventProvider: __COrgToIndForm_Event,IDisposable
 	{
 		#region Methods 
 		/// <summary>
@@ -324,7 +324,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 		// Call Finalize to dispose the class
 		public void Dispose()
 		{
-			Finalize();
+			typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
 			GC.SuppressFinalize(this);
 		}
 		#endregion

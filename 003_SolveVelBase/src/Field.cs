@@ -1,4 +1,4 @@
-using Omatic.RE;
+using Lanroria.RE;
 
 namespace SolveVel.Base
 {

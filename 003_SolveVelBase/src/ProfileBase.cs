@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Net.Mail;
 using System.Reflection;
-using Omatic.RE.TextStream;
+using Lanroria.RE.TextStream;
 using Newtonsoft.Json;
 
 namespace SolveVel.Base

@@ -1,6 +1,6 @@
 using Newtonsoft.Json;
 using Newtonsoft.Json.Linq;
-using Omatic.RE.TextStream;
+using Lanroria.RE.TextStream;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,4 +1,4 @@
-using Omatic.RE.TextStream;
+using Lanroria.RE.TextStream;
 using System;
 using SolveVel.Base;
 using Newtonsoft.Json;

@@ -14,6 +14,11 @@ namespace SolveVel.Base
         /// <summary>
         /// The value is remapped by name
         /// </summary>
-        Name
+        Name,
+        /// <summary>
+        /// Names the remappers read for the two methods
+        /// </summary>
+        Overwrite = Index,
+        MatchName = Name
     }
 }

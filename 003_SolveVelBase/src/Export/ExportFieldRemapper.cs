@@ -40,7 +40,7 @@ namespace SolveVel.Base.Export
                     });
                 }
             }
-            else if (this._options.Method == RemapMethod.ByMetaDataPosition)
+            else if (this._options.Method == RemapMethods.Index)
             {
                 int i = 0;
                 foreach (MetaField sourceField in this._sourceMetaData)

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 
 namespace SolveVel.Base.Export
 {
@@ -162,6 +163,12 @@ namespace SolveVel.Base.Export
                     this.NotifyAfterProcessRecord(new ExportProfileRecordEventArgs(currentRecord));
 
                     currentRecord = this.Source.GetNextRecord();
+                }
+
+                if (!String.IsNullOrEmpty(this.NotificationEmailRecipients))
+                {
+                    this.NotifyResults("Export profile " + this.Info.Name + " has run", String.Join("<br/>", this.Destinations.Select(d =>
+                        d.Destination.Name + ": " + d.Destination.SuccessfulRecordCount + " exported, " + d.Destination.FailedRecordCount + " failed")), null, null);
                 }
             }
             else throw new Exception("The profile is not authorized to be run.");

@@ -1,5 +1,5 @@
 using System;
-using Omatic.RE;
+using Lanroria.RE;
 
 namespace SolveVel.Base.Import
 {

@@ -63,6 +63,10 @@ namespace SolveVel.Base.Import
         {
             if (this.Session.Authorization.ImportProfileAuthorization.CanRun)
             {
+                // The source hooks the import events here, then BeforeImport and AfterImport
+                // frame the record loop.
+                this.ImportSource.SetDefaultsBeforeImport();
+                this.NotifyBeforeImport(new ImportEventArguments());
 
                 // The loop reads records until the source returns null, so an empty source gives
                 // zero counts and raises no record events.
@@ -88,6 +92,9 @@ namespace SolveVel.Base.Import
                     this.NotifyAfterProcessRecord(new ImportProfileRecordEventArgs(rec));
                     this.ImportSource.RecordProcessed(rec);
                 }
+                this.NotifyAfterImport();
+                if (!String.IsNullOrEmpty(this.NotificationEmailRecipients))
+                    this.NotifyResults("Import profile " + this.Info.Name + " has run", "Records imported: " + this.SuccessfulRecordCount + "<br/>Records failed: " + this.FailedRecordCount, null, null);
             }
             else
                 throw new Exception("The profile is not authorized to be run.");
