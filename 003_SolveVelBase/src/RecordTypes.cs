@@ -280,6 +280,21 @@ namespace SolveVel.Base
         /// <summary>
         /// 254 is the highest value in use.
         /// </summary>
-        RecordType_Participant_Guest_Email_IsInactive = 254
+        RecordType_Participant_Guest_Email_IsInactive = 254,
+        /// <summary>
+        /// An event record; 255 is now the highest value in use.
+        /// </summary>
+        Event = 255
+    }
+
+    /// <summary>
+    /// The values of an event record (RecordTypes.Event).
+    /// </summary>
+    public enum EventFields
+    {
+        Name = 1,
+        Description = 2,
+        StartDate = 3,
+        EndDate = 4
     }
 }

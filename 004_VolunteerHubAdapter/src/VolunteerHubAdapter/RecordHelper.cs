@@ -286,15 +286,15 @@ namespace VolunteerHubAdapter
         }
 
         /// <summary>
-        /// Properties are read through the given type, so the answer must be an instance of that
-        /// type for GetValue to succeed.
+        /// Properties are read through the given type. An answer of another type, such as a photos
+        /// answer under the single Value column, gives blank values.
         /// </summary>
         private void AddFieldsToObject(List<Field> fields, VolunteerHubApi.FormAnswer answer, string questionName, Type type)
         {
             foreach (var prop in type.GetProperties())
             {
                 if (prop.Name.ToUpper() != "FormQuestionUid".ToUpper())
-                    fields.Add(new Field { Name = string.Format("{0} - {1}", questionName, prop.Name), Value = prop.GetValue(answer, null) });
+                    fields.Add(new Field { Name = string.Format("{0} - {1}", questionName, prop.Name), Value = type.IsInstanceOfType(answer) ? prop.GetValue(answer, null) : string.Empty });
             }
         }
     }
