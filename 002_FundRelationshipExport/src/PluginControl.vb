@@ -298,8 +298,8 @@ Public Class PluginControl
         Try
             Dim DataItems As CDataItems
             Dim data_northamerican As System.Data.DataTable = New System.Data.DataTable("Table")
-            ' iREId must stay the first column. The double-click handler reads the record id from
-            ' column 0.
+            ' iREId holds the record id that the double-click handler reads from the row. It is
+            ' hidden below, so the grid neither shows nor exports it.
             data_northamerican.Columns.Add("iREId")
 
             For i As Integer = 0 To FieldsArray.Count - 1
@@ -572,14 +572,14 @@ Public Class PluginControl
             With objServer
                 .Init(RESessionContext)
                 ' The result is a two-dimensional array whose row 1 holds the descriptions.
-                ' Entries 0 through GetUpperBound(1)-1 are read, and blank descriptions are
+                ' Entries 0 through GetUpperBound(1) are read, and blank descriptions are
                 ' skipped.
                 Dim vari As Object = .CodeTableGetDataArray(WELSANOR.ECodeTableNumbers.eCTConsAddrTypeCodes, False, True)
                 Dim m_ar As Array = CType(vari, Array)
                 ' The placeholder must stay at index 0. btnProcess_Click and GetConstituentData
                 ' both treat index 0 as "none chosen".
                 Me.cbxAddressTypes.Items.Add("--Select--")
-                For i As Integer = 0 To m_ar.GetUpperBound(1) - 1
+                For i As Integer = 0 To m_ar.GetUpperBound(1)
                     If m_ar(1, i).ToString <> "" Then
                         Me.cbxAddressTypes.Items.Add(m_ar(1, i).ToString)
                     End If
@@ -614,7 +614,7 @@ Public Class PluginControl
                 ' index 0.
                 Me.cbxPhoneTypes.Items.Add("--Select--")
                 Me.cbxAltPhoneTypes.Items.Add("--Select--")
-                For i As Integer = 0 To m_ar.GetUpperBound(1) - 1
+                For i As Integer = 0 To m_ar.GetUpperBound(1)
                     If m_ar(1, i).ToString <> "" Then
                         Me.cbxPhoneTypes.Items.Add(m_ar(1, i).ToString)
                         Me.cbxAltPhoneTypes.Items.Add(m_ar(1, i).ToString)
@@ -680,7 +680,8 @@ Public Class PluginControl
                             ' of the file.
                             sLine = sLine.Replace(Microsoft.VisualBasic.vbNewLine, "")
                         Else
-                            sLine = CStr(Me.dgvData.Rows(iIndex).Cells(iRowColumn).Value)
+                            ' An empty cell writes no value but keeps its delimiter after the first column.
+                            sLine = IIf(iRowColumn > 0, DelimiterType, "")
                         End If
                     Else
                         If Not (TypeOf (Me.dgvData.Rows(iIndex).Cells(iRowColumn).Value) Is DBNull) Then
@@ -884,8 +885,8 @@ Public Class PluginControl
 
     Private Sub dgvData_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvData.CellDoubleClick
         Try
-            ' Column 0 is iREId, as added first in BindData.
-            Dim iREId As Integer = CInt(dgvData.Item(0, e.RowIndex).Value)
+            ' iREId is hidden from the grid's columns, so it is read from the row's bound DataRowView.
+            Dim iREId As Integer = CInt(CType(dgvData.Rows(e.RowIndex).DataBoundItem, System.Data.DataRowView)("iREId"))
             Call OpenConstituent(iREId)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
