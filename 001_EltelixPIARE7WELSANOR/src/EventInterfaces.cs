@@ -102,6 +102,15 @@ namespace Eltelix.PIA.RE7.WELSANOR
         void RemoveCreatedConstituent([In, Out, MarshalAs(UnmanagedType.Interface)] ref IBBTopObject a);
     }
 
+    [ComVisible(false), ComEventInterface(typeof(__CEducationForm), typeof(__CEducationForm_EventProvider)), TypeLibType((short)16)]
+    public interface __CEducationForm_Event
+    {
+        void add_AddCreatedConstituent(__CEducationForm_AddCreatedConstituentEventHandler handler);
+        void remove_AddCreatedConstituent(__CEducationForm_AddCreatedConstituentEventHandler handler);
+        void add_RemoveCreatedConstituent(__CEducationForm_RemoveCreatedConstituentEventHandler handler);
+        void remove_RemoveCreatedConstituent(__CEducationForm_RemoveCreatedConstituentEventHandler handler);
+    }
+
     [ComImport, Guid("EFE452FE-4B9B-11D4-80B5-00B0D0119B1C"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType((short)4112)]
     public interface __CGift
     {

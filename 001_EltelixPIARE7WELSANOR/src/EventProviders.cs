@@ -131,6 +131,14 @@ namespace Eltelix.PIA.RE7.WELSANOR
         }
     }
 
+    internal sealed partial class __CEducationForm_EventProvider
+    {
+        ~__CEducationForm_EventProvider()
+        {
+            EventProviderRelease.Release(this, ref m_ConnectionPoint, ref m_aEventSinkHelpers, helper => ((__CEducationForm_SinkHelper)helper).m_dwCookie);
+        }
+    }
+
     internal sealed partial class __CGift_EventProvider
     {
         ~__CGift_EventProvider()
