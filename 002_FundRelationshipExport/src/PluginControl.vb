@@ -224,11 +224,11 @@ Public Class PluginControl
 
                 For x = 1 To rowCount - 1
                     REQueryColumnsArray.Add(objQuery.QuerySet.FieldName(x).ToString)
-                    ' Any one of these three column names lets the query proceed. The id itself is
-                    ' read from the column named by QueryColumnName.
+                    ' Any one of the three id column names that GetQueryType gives lets the query
+                    ' proceed. The id itself is read from the column named by QueryColumnName.
                     If objQuery.QuerySet.FieldName(x).ToString = "Specific Record" Or _
                         objQuery.QuerySet.FieldName(x).ToString = "Individual Specific Record" Or _
-                        objQuery.QuerySet.FieldName(x).ToString = "Constituent Record" Then
+                        objQuery.QuerySet.FieldName(x).ToString = "Constituent Specific Record" Then
                         blnRowFound = True
                     End If
                 Next

@@ -141,7 +141,7 @@ namespace SolveVel.Base
             JObject jsonObject = JObject.Parse(value);
 
             JToken jsonInfo = jsonObject["Info"];
-            JToken jsonSource = jsonObject["ImportSource"]["Name"];
+            JToken jsonSource = (jsonObject["ImportSource"] ?? jsonObject["ExportSource"])["Name"];
 
             ProfileInfo info = JsonConvert.DeserializeObject<ProfileInfo>(jsonInfo.ToString());
 

@@ -277,9 +277,6 @@ namespace SolveVel.Base
         RecordType_OrganizationEmail_IsPrimary = 251,
         RecordType_OrganizationEmail_IsInactive = 252,
         RecordType_Participant_Guest_Email_IsPrimary = 253,
-        /// <summary>
-        /// 254 is the highest value in use.
-        /// </summary>
         RecordType_Participant_Guest_Email_IsInactive = 254,
         /// <summary>
         /// An event record; 255 is now the highest value in use.

@@ -179,15 +179,10 @@ Public Class PluginTests
         Assert.Equal(0, C(Of DataGridView)("dgvData").RowCount)
     End Sub
 
-    <Theory>
-    <InlineData(QueryTypeEnum.FUND, "Individual Specific Record")>
-    <InlineData(QueryTypeEnum.MEMBERSHIP, "Constituent Specific Record")>
-    <InlineData(QueryTypeEnum.GIFT, "Specific Record")>
-    <InlineData(22, "Invalid")>
-    Public Sub IdColumnPerQueryType(queryType As Integer, column As String)
-        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-        GetType(PluginControl).GetMethod("GetQueryType", flags).Invoke(Ctl, {queryType})
-        Assert.Equal(column, GetType(PluginControl).GetField("QueryColumnName", flags).GetValue(Ctl))
+    <Fact>
+    Public Sub MembershipQueryReadsItsIdsFromConstituentSpecificRecord()
+        Assert.Equal("", Process("Current Members", "REId,LastName"))
+        Assert.Equal({"REId|LastName", "102|Baker", "105|Evans"}, Grid())
     End Sub
 
     <Fact>

@@ -72,14 +72,17 @@ namespace SolveVelBase.Tests
         {
             var alpha = SavedProfile("Alpha");
             var beta = SavedProfile("Beta");
+            var export = new ExportProfileBase(Session()) { ExportSource = new ArraySource() };
+            export.Info.Name = "Delta";
+            export.Save();
             var helper = new ProfileHelper(Session());
 
             Assert.Equal(alpha.ID, helper.GetProfileIDFromName("Alpha"));
             Assert.Equal(Guid.Empty, helper.GetProfileIDFromName("Gamma"));
             Assert.True(helper.ProfileNameIsUniqueToID(alpha.ID, "Alpha"));
             Assert.False(helper.ProfileNameIsUniqueToID(beta.ID, "Alpha"));
-            Assert.Equal(new[] { "Alpha", "Beta" }, helper.GetProfileInfos().Select(i => i.Name).OrderBy(n => n));
-            Assert.All(helper.GetProfileInfos(), i => Assert.Equal("List source", i.SourceName));
+            Assert.Equal(new[] { "Alpha List source", "Beta List source", "Delta Array source" },
+                         helper.GetProfileInfos().Select(i => i.Name + " " + i.SourceName).OrderBy(n => n));
             Assert.Equal("Beta", helper.GetProfileInfo(beta.ID).Name);
         }
 

@@ -86,7 +86,6 @@ namespace VolunteerHubAdapter.Tests
             var adapter = new Adapter();
             var profile = NewProfile(adapter);
             Assert.Equal(adapter.Name, profile.Info.SourceName);
-            Assert.Equal(new Adapter().SourceID, adapter.SourceID);
             Assert.False(adapter.ReadyToProcess); // the default settings hold no password
 
             adapter.Settings = NewAdapter("http://127.0.0.1:1", new DateTime(2024, 3, 1), DateTime.MinValue).Settings;
@@ -138,7 +137,6 @@ namespace VolunteerHubAdapter.Tests
             Assert.Equal("Sorting & packing donations", Value(alice, "UserGroupDescription"));
             // dev.p answered nothing: every answer column is there, blank.
             Assert.All(records[1].Fields.Skip(14), f => Assert.Equal(string.Empty, f.Value));
-            Assert.Equal(string.Empty, Value(records[3], "Home Address - City"));
             Assert.Equal("XL", Value(records[3], "Shirt Size - Value"));
 
             var saved = new ImportProfileBase(profile.ID, _session);

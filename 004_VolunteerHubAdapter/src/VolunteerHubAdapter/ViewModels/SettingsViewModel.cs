@@ -86,8 +86,6 @@ namespace VolunteerHubAdapter.ViewModels
             _settings.Password = Password;
             _settings.LastRunDate = LastRunDate;
             _settings.EndRunDate = EndRunDate;
-            if (Adapter != null)
-                Adapter.Settings = _settings;
 
             Accepted = true;
             Close();

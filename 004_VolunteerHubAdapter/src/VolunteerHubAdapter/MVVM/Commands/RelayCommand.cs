@@ -13,9 +13,6 @@ namespace VolunteerHubAdapter.MVVM.Commands
 
         public RelayCommand(Action<object> execute, Predicate<object> canExecute = null)
         {
-            if (execute == null)
-                throw new ArgumentNullException("execute");
-
             _execute = execute;
             _canExecute = canExecute;
         }
