@@ -1,6 +1,5 @@
 // Stand-in for the text-stream store's entity repository: each entity is kept as JSON in a stream
 // named "<type name>.<entity ID>" of the StreamManager stand-in beside it.
-using System;
 using System.Collections.Generic;
 using System.Linq;
 using Eltelix.PIA.RE7.WELSANOR;
@@ -23,26 +22,21 @@ namespace Lanroria.RE.TextStream
 
         public TextStreamRepository(IBBSessionContext session)
         {
-            _session = session ?? throw new ArgumentNullException("session");
+            _session = session;
         }
 
         public void AddEntity(T entity)
         {
-            using (var mgr = new StreamManager(_session))
-            {
-                if (mgr.StreamExists(_prefix + entity.ID))
-                {
-                    throw new InvalidOperationException("An entity with the ID " + entity.ID + " is already stored.");
-                }
-                Write(mgr, entity);
-            }
+            SaveEntity(entity);
         }
 
         public void SaveEntity(T entity)
         {
             using (var mgr = new StreamManager(_session))
             {
-                Write(mgr, entity);
+                DBTextStream stream = mgr.GetStreamByName(_prefix + entity.ID);
+                stream.Text = JsonConvert.SerializeObject(entity);
+                mgr.SaveStream(stream);
             }
         }
 
@@ -60,13 +54,6 @@ namespace Lanroria.RE.TextStream
             {
                 return mgr.FindStreams(_prefix + "%").Select(s => JsonConvert.DeserializeObject<T>(s.Text)).ToList();
             }
-        }
-
-        private void Write(StreamManager mgr, T entity)
-        {
-            DBTextStream stream = mgr.GetStreamByName(_prefix + entity.ID);
-            stream.Text = JsonConvert.SerializeObject(entity);
-            mgr.SaveStream(stream);
         }
     }
 }
