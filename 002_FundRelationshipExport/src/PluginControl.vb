@@ -47,8 +47,8 @@ Public Class PluginControl
 
     ''' <summary>
     ''' Nothing means no query type has been resolved yet. btnProcess_Click uses that to decide
-    ''' whether a typed query name must be verified first. After any run it stays set, so later runs
-    ''' skip verification.
+    ''' whether a typed query name must be verified first. Editing the query box clears it, so the
+    ''' next run verifies the typed name again.
     ''' </summary>
     Dim QueryColumnName As String = Nothing
 
@@ -725,6 +725,10 @@ Public Class PluginControl
 
     Private Sub btnQuerySearch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnQuerySearch.Click
         Call QuerySearch()
+    End Sub
+
+    Private Sub tbxFundQuery_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles tbxFundQuery.TextChanged
+        QueryColumnName = Nothing
     End Sub
 
     Private Sub btnProcess_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnProcess.Click

@@ -145,6 +145,8 @@ namespace SolveVel.Base
 
             this.NotifyProfileBeforeRun(e);
 
+            if (e.Cancel) { return; }
+
             this.ExecuteRun();
 
             ProfileEventArgs a = new ProfileEventArgs(this);

@@ -58,7 +58,7 @@ namespace SolveVel.Base
                     {
                         profileID = infos.First(p => p.Name == name).ID;
                     }
-                    else
+                    else if (infos.Any(p => p.Name == name))
                     {
                         throw new Exception("More than 1 profile matched the name provided.");
                     }

@@ -1,7 +1,7 @@
 // The import tool's part for the VolunteerHub adapter, and the example of SolveVelBase: opens a
-// session on the RE7 stand-in, makes an import profile with the adapter as its source, maps the
-// source's fields, runs the profile, prints each record and the counts, then saves the profile
-// and loads it again by id and by name.
+// session on the RE7 stand-in, makes an import profile (the import engine stand-in's) with the
+// adapter as its source, maps the source's fields, runs the profile, prints each record and the
+// counts, then saves the profile and loads it again by id and by name.
 // Usage: ImportHost.exe <RE7 data file> <VolunteerHub URL> <user> <password> <last run date> <end run date>
 using System;
 using System.Globalization;
@@ -36,7 +36,7 @@ namespace ImportHost
                 }
             };
 
-            var profile = new ImportProfileBase(session);
+            var profile = new RE7ImportProfile(session);
             profile.Info.Name = "VolunteerHub sign-ups " + DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture);
             profile.Info.Description = "Sign-ups from " + args[4] + " to " + args[5];
             profile.ImportSource = adapter;
@@ -64,8 +64,9 @@ namespace ImportHost
 
             profile.Save();
             var byId = new ImportProfileBase(profile.ID, session);
-            Console.WriteLine("Loaded by id: {0}, source {1}, {2} fields, URL {3}",
-                byId.Info.Name, byId.ImportSource.Name, byId.FieldMapping.Count, ((Adapter)byId.ImportSource).Settings.URL);
+            Console.WriteLine("Loaded by id: {0}, source {1}, {2} fields, URL {3}, last run date {4:yyyy-MM-dd HH:mm:ss}",
+                byId.Info.Name, byId.ImportSource.Name, byId.FieldMapping.Count, ((Adapter)byId.ImportSource).Settings.URL,
+                ((Adapter)byId.ImportSource).Settings.LastRunDate);
             using (var helper = new ProfileHelper(session))
             {
                 var byName = new ImportProfileBase(helper.GetProfileIDFromName(profile.Info.Name), session);

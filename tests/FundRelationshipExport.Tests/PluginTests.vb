@@ -157,6 +157,10 @@ Public Class PluginTests
                       "Baker||303-555-0177||Annual Fund|102|75.00",
                       "Delta Foundation|1 Foundation Square|||Building Fund|104|5000.00",
                       "||||Building Fund|999|20.00"}, Grid())
+        ' A name typed after a run is verified again: a constituent query reads its own id column.
+        Assert.Equal("", Process("Major Prospects", "", "Business,Home,Mobile"))
+        Assert.Equal({"LastName|SecondaryAddress|Phone|AltPhone", "Archer|400 Market Plaza, Suite 5|217-555-0101|217-555-0191", "Chen||617-555-0103|"}, Grid())
+        Assert.Equal("'Nope' is Not a Valid Query", Process("Nope", "", "Business,Home,Mobile"))
     End Sub
 
     <Fact>

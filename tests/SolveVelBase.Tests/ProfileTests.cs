@@ -79,10 +79,11 @@ namespace SolveVelBase.Tests
 
             Assert.Equal(alpha.ID, helper.GetProfileIDFromName("Alpha"));
             Assert.Equal(Guid.Empty, helper.GetProfileIDFromName("Gamma"));
+            Assert.Equal(Guid.Empty, helper.GetProfileIDFromName("ALPHA"));
             Assert.True(helper.ProfileNameIsUniqueToID(alpha.ID, "Alpha"));
             Assert.False(helper.ProfileNameIsUniqueToID(beta.ID, "Alpha"));
-            Assert.Equal(new[] { "Alpha List source", "Beta List source", "Delta Array source" },
-                         helper.GetProfileInfos().Select(i => i.Name + " " + i.SourceName).OrderBy(n => n));
+            Assert.Equal(new[] { "Alpha List source Import", "Beta List source Import", "Delta Array source Export" },
+                         helper.GetProfileInfos().Select(i => i.Name + " " + i.SourceName + " " + i.Type).OrderBy(n => n));
             Assert.Equal("Beta", helper.GetProfileInfo(beta.ID).Name);
         }
 

@@ -45,6 +45,17 @@ namespace SolveVelBase.Tests
             Assert.Equal(2, source.Log.Count(l => l == "read"));
             Assert.DoesNotContain("after import", source.Log);
 
+            var cancelled = new ImportProfileBase(Session()) { ImportSource = new ListSource { Values = { "a" } } };
+            cancelled.BeforeImport += e => e.Cancel.CancelImport("closed");
+            cancelled.Run();
+            Assert.DoesNotContain("read", ((ListSource)cancelled.ImportSource).Log);
+            bool afterRun = false;
+            cancelled.ProfileBeforeRun += (s, e) => e.Cancel = true;
+            cancelled.ProfileAfterRun += (s, e) => afterRun = true;
+            cancelled.Run();
+            Assert.Equal(new[] { "defaults", "before import" }, ((ListSource)cancelled.ImportSource).Log);
+            Assert.False(afterRun);
+
             var denied = new ImportProfileBase(Session(ProfileRights.All & ~ProfileRights.Run)) { ImportSource = new ListSource { Values = { "a" } } };
             Assert.Equal("The profile is not authorized to be run.", Assert.Throws<Exception>(() => denied.Run()).Message);
             Assert.Empty(((ListSource)denied.ImportSource).Log);

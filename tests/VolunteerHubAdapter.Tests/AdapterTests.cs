@@ -60,7 +60,7 @@ namespace VolunteerHubAdapter.Tests
 
         private ImportProfileBase NewProfile(Adapter adapter)
         {
-            var profile = new ImportProfileBase(_session);
+            var profile = new RE7ImportProfile(_session);
             profile.Info.Name = "VolunteerHub " + Guid.NewGuid();
             profile.Info.Description = "test";
             profile.ImportSource = adapter;
@@ -139,8 +139,12 @@ namespace VolunteerHubAdapter.Tests
             Assert.All(records[1].Fields.Skip(14), f => Assert.Equal(string.Empty, f.Value));
             Assert.Equal("XL", Value(records[3], "Shirt Size - Value"));
 
-            var saved = new ImportProfileBase(profile.ID, _session);
+            // Each saved constituent moved LastRunDate on to the last sign-up handed out, so a
+            // second run in the same window gives only the sign-up dated after it.
+            var saved = new RE7ImportProfile(profile.ID, _session);
             Assert.Equal(_hub.Url, ((Adapter)saved.ImportSource).Settings.URL);
+            Assert.Equal(new DateTime(2024, 3, 28, 18, 10, 0), ((Adapter)saved.ImportSource).Settings.LastRunDate);
+            Assert.Equal(new[] { "bob.k" }, Run(saved).Select(r => Value(r, "Username")));
         }
 
         [Fact]

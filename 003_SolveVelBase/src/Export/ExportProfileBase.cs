@@ -32,7 +32,7 @@ namespace SolveVel.Base.Export
         /// <summary>
         /// Destinations is created lazily, so it is never null when read.
         /// </summary>
-        public ExportProfileBase(IIOSession session) : base(session) { }
+        public ExportProfileBase(IIOSession session) : base(session) { this.Info.Type = ProfileType.Export; }
         public ExportProfileBase(Guid ID, IIOSession session) : base(ID, session) { }
 
         /// <summary>

@@ -66,7 +66,9 @@ namespace SolveVel.Base.Import
                 // The source hooks the import events here, then BeforeImport and AfterImport
                 // frame the record loop.
                 this.ImportSource.SetDefaultsBeforeImport();
-                this.NotifyBeforeImport(new ImportEventArguments());
+                ImportEventArguments importArgs = new ImportEventArguments();
+                this.NotifyBeforeImport(importArgs);
+                if (importArgs.Cancel.ImportCancelled) return;
 
                 // The loop reads records until the source returns null, so an empty source gives
                 // zero counts and raises no record events.
