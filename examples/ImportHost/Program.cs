@@ -64,9 +64,9 @@ namespace ImportHost
 
             profile.Save();
             var byId = new ImportProfileBase(profile.ID, session);
+            var byIdSettings = ((Adapter)byId.ImportSource).Settings;
             Console.WriteLine("Loaded by id: {0}, source {1}, {2} fields, URL {3}, last run date {4:yyyy-MM-dd HH:mm:ss}",
-                byId.Info.Name, byId.ImportSource.Name, byId.FieldMapping.Count, ((Adapter)byId.ImportSource).Settings.URL,
-                ((Adapter)byId.ImportSource).Settings.LastRunDate);
+                byId.Info.Name, byId.ImportSource.Name, byId.FieldMapping.Count, byIdSettings.URL, byIdSettings.LastRunDate);
             using (var helper = new ProfileHelper(session))
             {
                 var byName = new ImportProfileBase(helper.GetProfileIDFromName(profile.Info.Name), session);
