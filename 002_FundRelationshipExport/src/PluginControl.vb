@@ -224,11 +224,9 @@ Public Class PluginControl
 
                 For x = 1 To rowCount - 1
                     REQueryColumnsArray.Add(objQuery.QuerySet.FieldName(x).ToString)
-                    ' Any one of the three id column names that GetQueryType gives lets the query
-                    ' proceed. The id itself is read from the column named by QueryColumnName.
-                    If objQuery.QuerySet.FieldName(x).ToString = "Specific Record" Or _
-                        objQuery.QuerySet.FieldName(x).ToString = "Individual Specific Record" Or _
-                        objQuery.QuerySet.FieldName(x).ToString = "Constituent Specific Record" Then
+                    ' Only the id column that GetQueryType gives for this query's type lets the
+                    ' query proceed, as the id is read from the column named by QueryColumnName.
+                    If objQuery.QuerySet.FieldName(x).ToString = QueryColumnName Then
                         blnRowFound = True
                     End If
                 Next
@@ -280,6 +278,7 @@ Public Class PluginControl
             Finally
                 If Not (objQuery Is Nothing) Then
                     objQuery.QuerySet.CloseDown()
+                    objQuery.CloseDown()
                     objQuery = Nothing
                 End If
             End Try
@@ -291,8 +290,8 @@ Public Class PluginControl
     End Function
 
     ''' <summary>
-    ''' Builds a string-typed DataTable and binds it to the grid. Returns False on any error and
-    ''' shows no message.
+    ''' Builds a string-typed DataTable and binds it to the grid. Returns False on any error, after
+    ''' showing its message.
     ''' </summary>
     Public Function BindData(ByVal Data As CData, ByVal FieldsArray As ArrayList) As Boolean
         Try
@@ -452,6 +451,7 @@ Public Class PluginControl
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message.ToString)
             Return False
         End Try
     End Function
@@ -593,6 +593,10 @@ Public Class PluginControl
                 objServer.CloseDown()
                 objServer = Nothing
             End If
+            If Not (objREServices Is Nothing) Then
+                objREServices.CloseDown()
+                objREServices = Nothing
+            End If
         End Try
     End Sub
 
@@ -630,6 +634,10 @@ Public Class PluginControl
                 objServer.CloseDown()
                 objServer = Nothing
             End If
+            If Not (objREServices Is Nothing) Then
+                objREServices.CloseDown()
+                objREServices = Nothing
+            End If
         End Try
     End Sub
 
@@ -638,12 +646,14 @@ Public Class PluginControl
     ''' that name.
     ''' </summary>
     Private Sub ExportToCsv(Optional ByVal DelimiterType As String = ",", Optional ByVal FileType As String = ".csv", Optional ByVal blnWriteColumnHeaderNames As Boolean = False)
+        Dim oExportStreamWriter As IO.StreamWriter = Nothing
+
         Try
             Dim sFile As String = ""
             Dim sLine As String = ""
 
             sFile = Me.tbxExportPath.Text & "\" & Me.tbxFilename.Text & FileType
-            Dim oExportStreamWriter As New IO.StreamWriter(sFile)
+            oExportStreamWriter = New IO.StreamWriter(sFile)
 
 
             ' Loop the input fields
@@ -700,6 +710,12 @@ Public Class PluginControl
             MsgBox("Your Export Is Complete!" & vbNewLine & vbNewLine & "Filename:  " & Me.tbxFilename.Text & FileType & vbNewLine & "Location:  " & Me.tbxExportPath.Text, MsgBoxStyle.Information, "The Raiser's Edge")
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
+        Finally
+            ' A failed write still closes the file.
+            If Not (oExportStreamWriter Is Nothing) Then
+                oExportStreamWriter.Close()
+                oExportStreamWriter = Nothing
+            End If
         End Try
     End Sub
 

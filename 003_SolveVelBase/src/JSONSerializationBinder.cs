@@ -1,3 +1,4 @@
+using Newtonsoft.Json;
 using Newtonsoft.Json.Serialization;
 using System;
 using System.Linq;
@@ -5,6 +6,11 @@ using System.Reflection;
 
 namespace SolveVel.Base
 {
+    /// <summary>
+    /// Binds the type names of a stored profile. Only profile types are bound: those of this
+    /// library and of the sources and destinations built on it, and the arrays, generic
+    /// collections, versions and system values that hold them; any other type name is refused.
+    /// </summary>
     internal class JSONSerializationBinder : DefaultSerializationBinder
     {
         public override Type BindToType(string assemblyName, string typeName)
@@ -14,12 +20,39 @@ namespace SolveVel.Base
 
             if (boundAssembly != null)
             {
-                return boundAssembly.GetType(typeName);
+                return ProfileType(boundAssembly.GetType(typeName), typeName);
             }
             else
             {
-                return base.BindToType(assemblyName, typeName);
+                return ProfileType(base.BindToType(assemblyName, typeName), typeName);
             }
+        }
+
+        private static Type ProfileType(Type type, string typeName)
+        {
+            if (type != null && !IsProfileType(type))
+            {
+                throw new JsonSerializationException("A stored profile can't hold the type " + typeName + ".");
+            }
+            return type;
+        }
+
+        private static bool IsProfileType(Type type)
+        {
+            if (type.IsArray)
+            {
+                return IsProfileType(type.GetElementType());
+            }
+            if (type.IsGenericType && !type.GetGenericArguments().All(IsProfileType))
+            {
+                return false;
+            }
+
+            string own = typeof(ProfileBase).Assembly.GetName().Name;
+            return (type.IsValueType && type.Assembly == typeof(object).Assembly) || type == typeof(string) || type == typeof(Version)
+                || (type.IsGenericType && type.Namespace == "System.Collections.Generic")
+                || type.Assembly.GetName().Name == own
+                || type.Assembly.GetReferencedAssemblies().Any(a => a.Name == own);
         }
     }
 }

@@ -206,7 +206,14 @@ namespace SolveVel.Base
                 mail.Body = body;
                 mail.IsBodyHtml = true;
 
-                this.Session.MailInfo.MailClient.Send(mail);
+                try
+                {
+                    this.Session.MailInfo.MailClient.Send(mail);
+                }
+                finally
+                {
+                    mail.Dispose();
+                }
             }
         }
 
@@ -282,6 +289,7 @@ namespace SolveVel.Base
                     }
                     catch (Exception)
                     {
+                        throw;
                     }
                 }
                 else

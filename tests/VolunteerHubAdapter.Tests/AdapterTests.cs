@@ -102,7 +102,11 @@ namespace VolunteerHubAdapter.Tests
         [Fact]
         public void MetaDataIsTheFixedColumnsThenTheFirstFormsQuestions()
         {
-            var names = NewAdapter(_hub.Url, new DateTime(2024, 3, 1), new DateTime(2024, 4, 1)).GetMetaData().Select(m => m.Name).ToList();
+            // A failed organization request leaves nothing cached: the next read asks again.
+            var adapter = NewAdapter("http://127.0.0.1:1", new DateTime(2024, 3, 1), new DateTime(2024, 4, 1));
+            Assert.ThrowsAny<WebException>(() => adapter.GetMetaData());
+            adapter.Settings.URL = _hub.Url;
+            var names = adapter.GetMetaData().Select(m => m.Name).ToList();
 
             Assert.Equal(new[] { "EventID", "EventName", "EventShortDescription", "EventLongDescription", "StartTime", "EndTime",
                 "Location", "UserGroupName", "UserGroupDescription", "UserRegistrationDate", "UserRegistrationHours",
@@ -145,6 +149,11 @@ namespace VolunteerHubAdapter.Tests
             Assert.Equal(_hub.Url, ((Adapter)saved.ImportSource).Settings.URL);
             Assert.Equal(new DateTime(2024, 3, 28, 18, 10, 0), ((Adapter)saved.ImportSource).Settings.LastRunDate);
             Assert.Equal(new[] { "bob.k" }, Run(saved).Select(r => Value(r, "Username")));
+
+            // A disposed adapter is no longer told of the profile's constituent saves.
+            adapter.Dispose();
+            profile.ImportSource = NewAdapter(_hub.Url, new DateTime(2024, 3, 1), new DateTime(2024, 4, 1));
+            Assert.Equal(7, Run(profile).Count);
         }
 
         [Fact]

@@ -94,13 +94,16 @@ namespace SolveVel.Base.Dictionary
                 try
                 {
                     //ensure dictionary name will be unique.
-                    if (this._dictionaries.Exists(d => d.ID != dictionary.ID && d.Name == dictionary.Name))
+                    if (this._dictionaries.Exists(d => d.ID != dictionary.ID && d.Name.ToUpper() == dictionary.Name.ToUpper()))
                     {
                         throw new Exception("The dictionary name already exists for another dictionary.");
                     }
                     else
                     {
                         _repository.SaveEntity(dictionary);
+
+                        // The cache holds the saved instance, so later name checks read its name.
+                        this._dictionaries[this._dictionaries.FindIndex(d => d.ID == dictionary.ID)] = dictionary;
                     }
                 }
                 catch (Exception ex)

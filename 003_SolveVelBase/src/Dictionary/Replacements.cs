@@ -40,9 +40,6 @@ namespace SolveVel.Base.Dictionary
                 // because the value's own name is already in the list.
                 if (_replacements[i] != value)
                 {
-                    // The owner is set before the checks run, so it stays set on the value even
-                    // when the checks throw and the slot keeps its old value.
-                    value.Dictionary = _dictionary;
                     try
                     {
                         // Both checks also scan the value being replaced at this index, so a new
@@ -57,6 +54,9 @@ namespace SolveVel.Base.Dictionary
                         throw new Exception("Unable to set the replacement value: " + ex.Message);
                     }
                     
+                    // The owner is set only after the checks pass, so a rejected value is never
+                    // linked to this dictionary.
+                    value.Dictionary = _dictionary;
                     _replacements[i] = value;
                 }
             }

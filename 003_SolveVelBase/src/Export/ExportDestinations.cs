@@ -22,9 +22,17 @@ namespace SolveVel.Base.Export
         public ExportDestinationInfo this[int i]
         {
             get { return this.destinations[i]; }
-            // The setter appends rather than replacing index i, so collection-initializer or
-            // indexed assignment grows the list.
-            set { this.AddDestination(value); }
+            // The setter replaces index i; like AddDestination, it gives the entry this profile if it
+            // has none.
+            set
+            {
+                if (value.Destination.Profile == null)
+                {
+                    value.Destination.Profile = this._profileBase;
+                }
+
+                this.destinations[i] = value;
+            }
         }
 
         public void AddDestination(ExportDestinationInfo Destination)

@@ -70,7 +70,7 @@ namespace VolunteerHubAdapter
         {
             if (_metaData == null)
             {
-                // Fetched once and cached for the life of the adapter.
+                // Fetched once and cached until the settings dialog is confirmed.
                 _metaData = Helper.MetaData;
             }
             return _metaData;
@@ -146,8 +146,9 @@ namespace VolunteerHubAdapter
             // into false, so only an explicit OK applies changes.
             if (configWindow.DialogResult.GetValueOrDefault() && configWindow.DialogResult != null)
             {
-                // Drop the helper so it is rebuilt against the edited settings.
+                // Drop the helper and the metadata so both are rebuilt against the edited settings.
                 _helper = null;
+                _metaData = null;
                 NotifyMetaDataChanged(new EventArgs());
                 response.Valid = true;
             }
@@ -199,6 +200,7 @@ namespace VolunteerHubAdapter
         {
             ImportProfile.BeforeImport -= BeforeImport;
             ImportProfile.AfterImport -= AfterImport;
+            ImportProfile.AfterConstituentSave -= AfterConstitSave;
         }
     }
 }

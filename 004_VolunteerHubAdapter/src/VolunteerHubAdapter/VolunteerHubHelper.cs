@@ -109,8 +109,8 @@ namespace VolunteerHubAdapter
         }
 
         /// <summary>
-        /// Any failure, including a network, gzip or JSON error, is swallowed and returns an empty
-        /// list. Callers cannot tell an error from the end of the pages.
+        /// Any failure, including a network, gzip or JSON error, is thrown to the caller, so it is
+        /// not taken for the end of the pages.
         /// </summary>
         public List<Event> GetEvents(int pageId)
         {
@@ -136,7 +136,7 @@ namespace VolunteerHubAdapter
             }
             catch (Exception)
             {
-                
+                throw;
             }
 
             return events;
@@ -147,7 +147,7 @@ namespace VolunteerHubAdapter
         /// </summary>
         public List<UserGroup> GetGroups(int pageId)
         {
-            // Like GetEvents, any failure returns an empty list instead of throwing.
+            // Like GetEvents, any failure is thrown to the caller.
             List<UserGroup> groups = new List<UserGroup>();
             try
             {
@@ -167,7 +167,7 @@ namespace VolunteerHubAdapter
             }
             catch (Exception)
             {
-              
+                throw;
             }
             return groups;
         }
@@ -210,7 +210,7 @@ namespace VolunteerHubAdapter
         /// <returns>A collection of user records from the service</returns>
         public List<VolunteerHubAdapter.Models.User> GetUsers(int page)
         {
-                // Unlike the page methods above, errors here propagate to the caller.
+                // Like the page methods above, errors here propagate to the caller.
                 List<VolunteerHubAdapter.Models.User> users;
                 //Create the web request
                 HttpWebRequest req = WebRequest.Create(_settings.URL + "/api/v1/users?query=LastUpdate&earliestLastUpdate=" + _settings.LastRunDate.ToString("yyyy-MM-ddTHH:mm:ss") + "&page=" + page) as HttpWebRequest;
@@ -298,6 +298,10 @@ namespace VolunteerHubAdapter
                 // form question columns, so field order stays stable.
                 if(_metaData == null)
                 {
+                    // The questions are read before the list is made, so a failed organization
+                    // request or an organization with no forms caches nothing and the next access
+                    // tries again. Only the first form's questions are used.
+                    FormQuestion[] questions = Organization.Forms[0].FormQuestions;
                     _metaData = new List<MetaField>();
                     _metaData.Add(new MetaField() { Name = "EventID", Type = typeof(string)});
                     _metaData.Add(new MetaField() { Name = "EventName", Type = typeof (string) });
@@ -314,9 +318,7 @@ namespace VolunteerHubAdapter
                     _metaData.Add(new MetaField() { Name = "UserId", Type = typeof(string) });
                     _metaData.Add(new MetaField() { Name = "Username", Type = typeof(string) });
 
-                    // Only the first form's questions are used. This throws if the organization
-                    // has no forms, and the first access triggers the organization request.
-                    foreach (FormQuestion question in Organization.Forms[0].FormQuestions)
+                    foreach (FormQuestion question in questions)
                         AddMetaDataForQuestionType(_metaData, question);
                 }
                 return _metaData;
