@@ -53,10 +53,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 		private void  Init()
 		{
 			IConnectionPoint pThisPoint = null;
-			Guid thisGuid = new Guid(new Byte[]{Convert.ToByte (0xB8),Convert.ToByte (0x68),Convert.ToByte (0xEB),Convert.ToByte (0x34),Convert.ToByte (0x9B),Convert.ToByte (0x4B),Convert.ToByte (0xD4),Convert.ToByte (0x11),Convert.ToByte (0x80),Convert.ToByte (0xB5),Convert.ToByte (0x00),Convert.ToByte (0xB0),Convert.ToByte (0xD0),Convert.ToByte (0x11),Convert.ToByte (0x9B),Convert.ToByte (0x1C)});
+			Guid thisGuid = new Guid(new Byte[]{0xB8,0x68,0xEB,0x34,0x9B,0x4B,0xD4,0x11,0x80,0xB5,0x00,0xB0,0xD0,0x11,0x9B,0x1C});
 
 			m_ConnectionPointContainer.FindConnectionPoint(ref thisGuid, out pThisPoint);
-			m_ConnectionPoint = (IConnectionPoint)pThisPoint;
+			m_ConnectionPoint = pThisPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

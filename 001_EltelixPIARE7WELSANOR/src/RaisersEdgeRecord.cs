@@ -120,10 +120,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			IConnectionPoint pThisPoint = null;
 			// Interface ID of the record event interface; these bytes must match the host's type
 			// library exactly.
-			Guid thisGuid = new Guid(new Byte[]{Convert.ToByte (0x17),Convert.ToByte (0x76),Convert.ToByte (0xD8),Convert.ToByte (0x27),Convert.ToByte (0x24),Convert.ToByte (0x07),Convert.ToByte (0xD4),Convert.ToByte (0x11),Convert.ToByte (0xBE),Convert.ToByte (0x1A),Convert.ToByte (0x00),Convert.ToByte (0xC0),Convert.ToByte (0x4F),Convert.ToByte (0x20),Convert.ToByte (0xD2),Convert.ToByte (0xDD)});
+			Guid thisGuid = new Guid(new Byte[]{0x17,0x76,0xD8,0x27,0x24,0x07,0xD4,0x11,0xBE,0x1A,0x00,0xC0,0x4F,0x20,0xD2,0xDD});
 			
 			m_ConnectionPointContainer.FindConnectionPoint(ref thisGuid, out pThisPoint);
-			m_ConnectionPoint = (IConnectionPoint)pThisPoint;
+			m_ConnectionPoint = pThisPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 					

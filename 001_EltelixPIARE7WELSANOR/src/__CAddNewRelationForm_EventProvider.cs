@@ -23,7 +23,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid tmp_guid = new System.Guid(new byte[] { 121, 116, 58, 176, 211, 211, 213, 17, 167, 12, 0, 176, 208, 41, 167, 211 });
             m_ConnectionPointContainer.FindConnectionPoint(ref tmp_guid, out pCP);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

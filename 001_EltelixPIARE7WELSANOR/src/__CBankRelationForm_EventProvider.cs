@@ -23,7 +23,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid tmp_guid = new System.Guid(new byte[] { 88, 80, 204, 7, 21, 77, 212, 17, 128, 181, 0, 176, 208, 17, 155, 28 });
             m_ConnectionPointContainer.FindConnectionPoint(ref tmp_guid, out pCP);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

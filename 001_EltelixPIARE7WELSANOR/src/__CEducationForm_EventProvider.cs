@@ -26,7 +26,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid tmp_guid = new System.Guid(new byte[] { 238, 222, 48, 82, 110, 142, 0, 70, 186, 80, 123, 195, 156, 70, 183, 1 });
             m_ConnectionPointContainer.FindConnectionPoint(ref tmp_guid, out pCP);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

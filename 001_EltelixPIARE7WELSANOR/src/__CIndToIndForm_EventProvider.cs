@@ -21,7 +21,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
             m_aEventSinkHelpers = new ArrayList();
         }
         public void add_UpdateSpouseInfo(__CIndToIndForm_UpdateSpouseInfoEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -34,11 +34,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_UpdateSpouseInfo(__CIndToIndForm_UpdateSpouseInfoEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -64,11 +64,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_AddCreatedConstituent(__CIndToIndForm_AddCreatedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -81,11 +81,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_AddCreatedConstituent(__CIndToIndForm_AddCreatedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -111,11 +111,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_RemoveCreatedConstituent(__CIndToIndForm_RemoveCreatedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -128,11 +128,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_RemoveCreatedConstituent(__CIndToIndForm_RemoveCreatedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -158,11 +158,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_AddDeletedConstituent(__CIndToIndForm_AddDeletedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -175,11 +175,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_AddDeletedConstituent(__CIndToIndForm_AddDeletedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -205,11 +205,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_RemoveDeletedConstituent(__CIndToIndForm_RemoveDeletedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -222,11 +222,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_RemoveDeletedConstituent(__CIndToIndForm_RemoveDeletedConstituentEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -252,11 +252,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_OpenIndividual(__CIndToIndForm_OpenIndividualEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -269,11 +269,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_OpenIndividual(__CIndToIndForm_OpenIndividualEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -299,11 +299,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_RelationFormSaved(__CIndToIndForm_RelationFormSavedEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -316,11 +316,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_RelationFormSaved(__CIndToIndForm_RelationFormSavedEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -346,7 +346,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public __CIndToIndForm_EventProvider(object connectionPointContainer) {

@@ -33,7 +33,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			// If the container has no connection point for this IID, the call throws before either
 			// field is set, so the next subscription tries again.
 			m_ConnectionPointContainer.FindConnectionPoint(ref card, out tmp );
-            m_ConnectionPoint = (IConnectionPoint)tmp;
+            m_ConnectionPoint = tmp;
             // The list is created together with the connection point, so the add methods can rely
             // on both being set once Init has run.
             m_aEventSinkHelpers = new ArrayList();

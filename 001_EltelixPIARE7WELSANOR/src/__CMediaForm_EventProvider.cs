@@ -20,7 +20,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
             // subscription, and release when the last sink is removed.
             System.Guid g = new System.Guid(new byte[16] {190, 104, 235, 52, 155, 75, 212, 17, 128, 181, 0, 176, 208, 17, 155, 28});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         

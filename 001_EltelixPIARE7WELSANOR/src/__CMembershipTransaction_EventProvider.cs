@@ -45,7 +45,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 				// interface.
 				this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGUID, out tmpConnectionPoint);
 			}
-			m_ConnectionPoint = (IConnectionPoint) tmpConnectionPoint;
+			m_ConnectionPoint = tmpConnectionPoint;
 
 			/// <summary>
 			///  Create ArrayList for the __CMembershipTransaction_SinkHelper objects

@@ -56,7 +56,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             IConnectionPoint point = null;
             Guid guid = new Guid(new byte[] { 0x16, 0x97, 100, 0x2e, 0x9c, 0x4b, 0xd4, 0x11, 0x80, 0xb5, 0, 0xb0, 0xd0, 0x11, 0x9b, 0x1c });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = (IConnectionPoint) point;
+            this.m_ConnectionPoint = point;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 

@@ -24,10 +24,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 
 			// Interface ID of the event interface; these bytes must match the host's type library
 			// exactly or the lookup fails.
-			Guid thisGuid = new Guid(new Byte[]{Convert.ToByte (0x50),Convert.ToByte (0x50),Convert.ToByte (0xCC),Convert.ToByte (0x07),Convert.ToByte (0x15),Convert.ToByte (0x4D),Convert.ToByte (0xD4),Convert.ToByte (0x11),Convert.ToByte (0x80),Convert.ToByte (0xB5),Convert.ToByte (0x00),Convert.ToByte (0xB0),Convert.ToByte (0xD0),Convert.ToByte (0x11),Convert.ToByte (0x9B),Convert.ToByte (0x1C)});
+			Guid thisGuid = new Guid(new Byte[]{0x50,0x50,0xCC,0x07,0x15,0x4D,0xD4,0x11,0x80,0xB5,0x00,0xB0,0xD0,0x11,0x9B,0x1C});
 
 			m_ConnectionPointContainer.FindConnectionPoint(ref thisGuid, out pThisPoint);
-			m_ConnectionPoint = (IConnectionPoint) pThisPoint;
+			m_ConnectionPoint = pThisPoint;
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 

@@ -48,7 +48,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
 				// this source interface.
 				this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGUID, out tmpConnectionPoint);
 			}
-			m_ConnectionPoint = (IConnectionPoint) tmpConnectionPoint;
+			m_ConnectionPoint = tmpConnectionPoint;
 
 			/// <summary>
 			///  Create ArrayList for the __COrgToOrgForm_SinkHelper objects

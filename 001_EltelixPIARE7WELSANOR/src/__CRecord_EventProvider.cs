@@ -21,7 +21,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
             m_aEventSinkHelpers = new ArrayList();
         }
         public void add_UpdateSpouseName(__CRecord_UpdateSpouseNameEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -34,11 +34,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_UpdateSpouseName(__CRecord_UpdateSpouseNameEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -64,11 +64,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_ShowFinancialInfo(__CRecord_ShowFinancialInfoEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -81,11 +81,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_ShowFinancialInfo(__CRecord_ShowFinancialInfoEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -111,11 +111,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void add_ShowConvertMessage(__CRecord_ShowConvertMessageEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_ConnectionPoint == null)) {
                     Init();
@@ -128,11 +128,11 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 m_aEventSinkHelpers.Add(tempSinkHelper);
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public void remove_ShowConvertMessage(__CRecord_ShowConvertMessageEventHandler handler) {
-            Monitor.Enter((object)(this));
+            Monitor.Enter(this);
             try {
                 if ((m_aEventSinkHelpers != null)) {
                     int count = m_aEventSinkHelpers.Count;
@@ -158,7 +158,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
                 }
             }
             finally {
-                Monitor.Exit((object)(this));
+                Monitor.Exit(this);
             }
         }
         public __CRecord_EventProvider(object connectionPointContainer) {

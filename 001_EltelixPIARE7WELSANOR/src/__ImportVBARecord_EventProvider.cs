@@ -27,7 +27,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP = null;
             System.Guid tmp_guid = new System.Guid(new byte[] { 33, 118, 216, 39, 36, 7, 212, 17, 190, 26, 0, 192, 79, 32, 210, 221 });
             m_ConnectionPointContainer.FindConnectionPoint(ref tmp_guid, out pCP);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
 

@@ -82,7 +82,7 @@ namespace Eltelix.PIA.RE7.WELSANOR
             IConnectionPoint point = null;
             Guid guid = new Guid(new byte[] { 0x2b, 0x76, 0xd8, 0x27, 0x24, 0x7, 0xd4, 0x11, 190, 0x1a, 0, 0xc0, 0x4f, 0x20, 210, 0xdd });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out point);
-            this.m_ConnectionPoint = (IConnectionPoint) point;
+            this.m_ConnectionPoint = point;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 

@@ -31,7 +31,7 @@ namespace Eltelix.PIA.RE7.WELSANOR {
             // A failure HRESULT surfaces as an exception before m_ConnectionPoint is assigned, so
             // the add that called Init fails with no sink registered.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
