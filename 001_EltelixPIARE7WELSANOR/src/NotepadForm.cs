@@ -67,12 +67,12 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__CNotepadForm_SinkHelper helper = new __CNotepadForm_SinkHelper();
 				// Advise comes before the delegate is set, and RefreshGrid's null check ignores
 				// any call in between.
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_RefreshGridDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}

@@ -140,13 +140,13 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
 				// Advise comes before the delegate is set; the helper's null checks ignore any
 				// event in between. If Advise throws, nothing is listed and the lock is still
 				// released.
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_BeforeOpenDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -207,10 +207,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_BeforeSaveDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -262,10 +262,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_AfterSaveDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -314,10 +314,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_BeforeDeleteDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -369,10 +369,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_CloseRecordDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -421,10 +421,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__RaisersEdgeRecord_SinkHelper helper = new __RaisersEdgeRecord_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_AfterDeleteDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}

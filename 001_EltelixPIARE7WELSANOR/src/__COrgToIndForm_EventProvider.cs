@@ -44,13 +44,13 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__COrgToIndForm_SinkHelper helper = new __COrgToIndForm_SinkHelper();
 				// If Advise throws, the helper is never listed and the finally block still
 				// releases the lock.
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
+				m_ConnectionPoint.Advise(helper,out cookie);
 				// Unadvise needs this cookie to drop exactly this connection.
-				helper.m_dwCookie = processIDCookie;
+				helper.m_dwCookie = cookie;
 				helper.m_AddCreatedConstituentDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -114,10 +114,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__COrgToIndForm_SinkHelper helper = new __COrgToIndForm_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_RemoveCreatedConstituentDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -167,10 +167,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__COrgToIndForm_SinkHelper helper = new __COrgToIndForm_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_AddDeletedConstituentDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -217,10 +217,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__COrgToIndForm_SinkHelper helper = new __COrgToIndForm_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_RemoveDeletedConstituentDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -267,10 +267,10 @@ namespace Eltelix.PIA.RE7.WELSANOR
 			{
 				if (m_ConnectionPoint == null)
 					Init();
-				int processIDCookie = 0;
+				int cookie = 0;
 				__COrgToIndForm_SinkHelper helper = new __COrgToIndForm_SinkHelper();
-				m_ConnectionPoint.Advise(helper,out processIDCookie);
-				helper.m_dwCookie = processIDCookie;
+				m_ConnectionPoint.Advise(helper,out cookie);
+				helper.m_dwCookie = cookie;
 				helper.m_RelationFormSavedDelegate = Handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
