@@ -23,11 +23,11 @@ namespace Eltelix.PIA.RE7.WELSANOR
         private void Init()
         {
             IConnectionPoint tmp = null;
-            Guid card = new Guid(
+            Guid iid = new Guid(
 				new byte[] { 0x1c, 0x76, 0xd8, 0x27, 0x24, 0x7, 0xd4, 
 					0x11, 0xbe, 0x1a, 0x0, 0xc0, 0x4f, 0x20, 0xd2, 
 					0xdd } );
-			m_ConnectionPointContainer.FindConnectionPoint(ref card, out tmp );
+			m_ConnectionPointContainer.FindConnectionPoint(ref iid, out tmp );
             m_ConnectionPoint = tmp;
             m_aEventSinkHelpers = new ArrayList();
         }

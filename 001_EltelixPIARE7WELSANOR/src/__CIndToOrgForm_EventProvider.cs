@@ -26,13 +26,13 @@ namespace Eltelix.PIA.RE7.WELSANOR
         private void Init()
         {
             IConnectionPoint tmp = null;
-            Guid card = new Guid(
+            Guid iid = new Guid(
 				new byte[] { 0x4e, 0x50, 0xcc, 0x7, 0x15, 0x4d, 0xd4, 
 					0x11, 0x80, 0xb5, 0x0, 0xb0, 0xd0, 0x11, 0x9b, 
 					0x1c } );
 			// If the container has no connection point for this IID, the call throws before either
 			// field is set, so the next subscription tries again.
-			m_ConnectionPointContainer.FindConnectionPoint(ref card, out tmp );
+			m_ConnectionPointContainer.FindConnectionPoint(ref iid, out tmp );
             m_ConnectionPoint = tmp;
             // The list is created together with the connection point, so the add methods can rely
             // on both being set once Init has run.
