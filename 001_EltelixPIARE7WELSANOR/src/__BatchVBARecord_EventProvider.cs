@@ -10,8 +10,8 @@ namespace Eltelix.PIA.RE7.WELSANOR
     internal sealed partial class __BatchVBARecord_EventProvider : __BatchVBARecord_Event, IDisposable
     {
         /// <summary>
-        /// Same subscription scheme as the form provider, for the four batch record events, on its
-        /// own connection point.
+        /// Same subscription scheme as __CIndToOrgForm_EventProvider, for the four batch record
+        /// events, on its own connection point.
         /// </summary>
         private IConnectionPointContainer m_ConnectionPointContainer;        
         private ArrayList m_aEventSinkHelpers;
