@@ -296,16 +296,16 @@ Public Class PluginControl
     Public Function BindData(ByVal Data As CData, ByVal FieldsArray As ArrayList) As Boolean
         Try
             Dim DataItems As CDataItems
-            Dim data_northamerican As System.Data.DataTable = New System.Data.DataTable("Table")
+            Dim dtData As System.Data.DataTable = New System.Data.DataTable("Table")
             ' iREId holds the record id that the double-click handler reads from the row. It is
             ' hidden below, so the grid neither shows nor exports it.
-            data_northamerican.Columns.Add("iREId")
+            dtData.Columns.Add("iREId")
 
             For i As Integer = 0 To FieldsArray.Count - 1
                 ' Field names are CDataItems property names, because PluginControl_Load fills
                 ' clbFields from those properties. Each one becomes both a column name and a
                 ' Select Case key below.
-                data_northamerican.Columns.Add(FieldsArray.Item(i).ToString)
+                dtData.Columns.Add(FieldsArray.Item(i).ToString)
             Next
 
             If Me.cbxIncludeOrigQuery.Checked Then
@@ -328,7 +328,7 @@ Public Class PluginControl
                     Next
 
                     For e As Integer = 0 To REQueryColumnsArray.Count - 1
-                        data_northamerican.Columns.Add(REQueryColumnsArray.Item(e).ToString)
+                        dtData.Columns.Add(REQueryColumnsArray.Item(e).ToString)
                     Next
                 End If
             End If
@@ -337,7 +337,7 @@ Public Class PluginControl
             For x As Integer = 0 To Data.DataItems.Count - 1
                 DataItems = CType(Data.DataItems.Item(x), CDataItems)
 
-                Dim Row As System.Data.DataRow = data_northamerican.NewRow
+                Dim Row As System.Data.DataRow = dtData.NewRow
 
                 Row("iREId") = DataItems.REId
 
@@ -418,7 +418,7 @@ Public Class PluginControl
                 Next
 
 
-                data_northamerican.Rows.Add(Row)
+                dtData.Rows.Add(Row)
             Next
 
 
@@ -436,18 +436,18 @@ Public Class PluginControl
                             If Not (QueryRowData.Item(q) Is Nothing) Then
                                 ' REQueryColumnsArray is looked up after the "_orig" renaming, so
                                 ' it must be the same list that was used to add the columns.
-                                data_northamerican.Rows(i).Item(REQueryColumnsArray.Item(q)) = QueryRowData.Item(q).ToString
+                                dtData.Rows(i).Item(REQueryColumnsArray.Item(q)) = QueryRowData.Item(q).ToString
                             End If
                         Next
                     Next
                 End If
             End If
 
-            data_northamerican.Columns(0).ColumnMapping = System.Data.MappingType.Hidden
+            dtData.Columns(0).ColumnMapping = System.Data.MappingType.Hidden
             ' This clears columns left over from the previous DataSource before the new table is
             ' bound.
             dgvData.Columns.Clear()
-            Me.dgvData.DataSource = data_northamerican
+            Me.dgvData.DataSource = dtData
 
             Return True
         Catch ex As Exception
