@@ -314,11 +314,11 @@ Public Class PluginControl
                     ' already added, since DataTable column names must be unique. They get "_orig"
                     ' appended, so "LastName" becomes "LastName_orig". The renamed entry no longer
                     ' matches, so running this twice does not add the suffix again.
-                    Dim ActualClass As System.Reflection.PropertyInfo() = GetType(CDataItems).GetProperties()
+                    Dim ItemProperties As System.Reflection.PropertyInfo() = GetType(CDataItems).GetProperties()
 
                     For i As Integer = 0 To REQueryColumnsArray.Count - 1
                         ' Iterate through every query result
-                        For Each PropInfo As System.Reflection.PropertyInfo In ActualClass
+                        For Each PropInfo As System.Reflection.PropertyInfo In ItemProperties
                             ' Iterate through every class property
                             ' If the REQueryColumnArray column conforms to a class property then amend it
                             If REQueryColumnsArray.Item(i) = PropInfo.Name Then
@@ -725,8 +725,8 @@ Public Class PluginControl
         Try
             ' The field list comes from the CDataItems properties by reflection. A new property
             ' therefore shows up here automatically, but BindData still needs a matching Case.
-            Dim ActualClass As System.Reflection.PropertyInfo() = GetType(CDataItems).GetProperties()
-            For Each PropInfo As System.Reflection.PropertyInfo In ActualClass
+            Dim ItemProperties As System.Reflection.PropertyInfo() = GetType(CDataItems).GetProperties()
+            For Each PropInfo As System.Reflection.PropertyInfo In ItemProperties
                 clbFields.Items.Add(PropInfo.Name)
             Next
 
