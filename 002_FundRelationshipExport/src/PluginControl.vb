@@ -215,24 +215,24 @@ Public Class PluginControl
                 ' Get Every Column In The Query
                 REQueryColumnsArray = New ArrayList
 
-                Dim rowCount As Integer
+                Dim columnCount As Integer
 
                 'Test Whether Or Not The Column Exists In The Query To Record An Appropriate REId
-                Dim blnRowFound As Boolean = False
+                Dim blnIdColumnFound As Boolean = False
                 ' This loop starts at field 1, so field 0 is never added to REQueryColumnsArray.
-                rowCount = objQuery.QuerySet.FieldCount
+                columnCount = objQuery.QuerySet.FieldCount
 
-                For x = 1 To rowCount - 1
+                For x = 1 To columnCount - 1
                     REQueryColumnsArray.Add(objQuery.QuerySet.FieldName(x).ToString)
                     ' Only the id column that GetQueryType gives for this query's type lets the
                     ' query proceed, as the id is read from the column named by QueryColumnName.
                     If objQuery.QuerySet.FieldName(x).ToString = QueryColumnName Then
-                        blnRowFound = True
+                        blnIdColumnFound = True
                     End If
                 Next
 
 
-                If Not blnRowFound Then
+                If Not blnIdColumnFound Then
                     MsgBox("No REId Defined" & vbNewLine & "The Query Must Contain The Column '" & QueryColumnName & "'", MsgBoxStyle.Exclamation, "The Raiser's Edge")
                     Return Nothing
                 Else
@@ -264,7 +264,7 @@ Public Class PluginControl
                         Dim QueryRowItems As New ArrayList
                         ' These bounds must stay the same as the column loop above. Value t-1 in
                         ' each row list then belongs to REQueryColumnsArray entry t-1.
-                        For t = 1 To rowCount - 1
+                        For t = 1 To columnCount - 1
                             QueryRowItems.Add(objQuery.QuerySet.Fieldvalue(t))
                         Next
                         QRowArray.Add(QueryRowItems)
