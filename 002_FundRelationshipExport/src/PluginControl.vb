@@ -657,16 +657,16 @@ Public Class PluginControl
 
 
             ' Loop the input fields
-            Dim iRowCount As Integer, iRowColumn As Integer
+            Dim iLastColumn As Integer, iRowColumn As Integer
 
-            iRowCount = Me.dgvData.Columns.Count - 1
+            iLastColumn = Me.dgvData.Columns.Count - 1
 
             ' Add the column headers if wanted
             If blnWriteColumnHeaderNames = True Then
-                For iRowColumn = 0 To iRowCount
+                For iRowColumn = 0 To iLastColumn
                     ' Delimiter characters are removed from header names so a name cannot split
                     ' into two fields.
-                    sLine = sLine + (Replace(Me.dgvData.Columns(iRowColumn).Name, DelimiterType, "") & IIf(iRowColumn < iRowCount, DelimiterType, ""))
+                    sLine = sLine + (Replace(Me.dgvData.Columns(iRowColumn).Name, DelimiterType, "") & IIf(iRowColumn < iLastColumn, DelimiterType, ""))
                 Next
                 oExportStreamWriter.WriteLine(sLine)
             End If
