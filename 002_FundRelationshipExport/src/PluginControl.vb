@@ -574,14 +574,13 @@ Public Class PluginControl
                 ' The result is a two-dimensional array whose row 1 holds the descriptions.
                 ' Entries 0 through GetUpperBound(1) are read, and blank descriptions are
                 ' skipped.
-                Dim vari As Object = .CodeTableGetDataArray(WELSANOR.ECodeTableNumbers.eCTConsAddrTypeCodes, False, True)
-                Dim m_ar As Array = CType(vari, Array)
+                Dim arCodeTable As Array = CType(.CodeTableGetDataArray(WELSANOR.ECodeTableNumbers.eCTConsAddrTypeCodes, False, True), Array)
                 ' The placeholder must stay at index 0. btnProcess_Click and GetConstituentData
                 ' both treat index 0 as "none chosen".
                 Me.cbxAddressTypes.Items.Add("--Select--")
-                For i As Integer = 0 To m_ar.GetUpperBound(1)
-                    If m_ar(1, i).ToString <> "" Then
-                        Me.cbxAddressTypes.Items.Add(m_ar(1, i).ToString)
+                For i As Integer = 0 To arCodeTable.GetUpperBound(1)
+                    If arCodeTable(1, i).ToString <> "" Then
+                        Me.cbxAddressTypes.Items.Add(arCodeTable(1, i).ToString)
                     End If
                 Next
                 Me.cbxAddressTypes.SelectedIndex = 0
@@ -612,16 +611,15 @@ Public Class PluginControl
 
             With objServer
                 .Init(RESessionContext)
-                Dim vari As Object = .CodeTableGetDataArray(WELSANOR.ECodeTableNumbers.eCTConsPhoneTypeCodes, False, True)
-                Dim m_ar As Array = CType(vari, Array)
+                Dim arCodeTable As Array = CType(.CodeTableGetDataArray(WELSANOR.ECodeTableNumbers.eCTConsPhoneTypeCodes, False, True), Array)
                 ' Both phone combo boxes share one code table. Each gets the same placeholder at
                 ' index 0.
                 Me.cbxPhoneTypes.Items.Add("--Select--")
                 Me.cbxAltPhoneTypes.Items.Add("--Select--")
-                For i As Integer = 0 To m_ar.GetUpperBound(1)
-                    If m_ar(1, i).ToString <> "" Then
-                        Me.cbxPhoneTypes.Items.Add(m_ar(1, i).ToString)
-                        Me.cbxAltPhoneTypes.Items.Add(m_ar(1, i).ToString)
+                For i As Integer = 0 To arCodeTable.GetUpperBound(1)
+                    If arCodeTable(1, i).ToString <> "" Then
+                        Me.cbxPhoneTypes.Items.Add(arCodeTable(1, i).ToString)
+                        Me.cbxAltPhoneTypes.Items.Add(arCodeTable(1, i).ToString)
                     End If
                 Next
                 Me.cbxPhoneTypes.SelectedIndex = 0
