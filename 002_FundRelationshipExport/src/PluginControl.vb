@@ -247,7 +247,7 @@ Public Class PluginControl
 
                         ' Get The Constituent Data From RE
 
-                        Dim FurtherDataItems As New CDataItems
+                        Dim FurtherDataItems As CDataItems
                         ' If the lookup returns Nothing, an empty item is still added below. That
                         ' keeps Data.DataItems index i paired with QRowArray index i, which
                         ' BindData relies on when it writes query values into Rows(i).
@@ -256,8 +256,7 @@ Public Class PluginControl
                         If Not (FurtherDataItems Is Nothing) Then
                             Data.DataItems.Add(FurtherDataItems)
                         Else
-                            Dim DataItems2 As New CDataItems
-                            Data.DataItems.Add(DataItems2)
+                            Data.DataItems.Add(New CDataItems)
                         End If
 
                         ' Get The Query Row Data
@@ -427,7 +426,7 @@ Public Class PluginControl
                     ' Row i of the table comes from Data.DataItems(i). This only lines up because
                     ' GetBaseData adds exactly one item per query row.
                     For i As Integer = 0 To QRowArray.Count - 1
-                        Dim QueryRowData As New ArrayList
+                        Dim QueryRowData As ArrayList
 
                         QueryRowData = CType(QRowArray.Item(i), ArrayList)
                         For q As Integer = 0 To QueryRowData.Count - 1
@@ -787,7 +786,7 @@ Public Class PluginControl
                     MsgBox("You Must First Enter an Alternate Phone Type Before Running This Query", MsgBoxStyle.Critical, "The Raiser's Edge")
                 Else
                     If Me.tbxFundQuery.Text <> "" Then
-                        Dim Data As New CData
+                        Dim Data As CData
 
                         ' QuerySearch or an earlier verification has already set the id column, so
                         ' the name is not looked up again.
@@ -830,7 +829,6 @@ Public Class PluginControl
 
                 Dim strDelimiter As String = ""
                 Dim strFileType As String = ""
-                Dim strFullPath As String = ""
 
                 ' One of the two radio buttons is always checked, because Comma starts checked and
                 ' both are in the same group.
@@ -848,8 +846,6 @@ Public Class PluginControl
                     MsgBox("You Must First Enter a Filename", MsgBoxStyle.Critical, "The Raiser's Edge")
                     Me.tbxFilename.Focus()
                 Else
-                    strFullPath = ""
-                    strFullPath = Me.tbxExportPath.Text & "\" & Me.tbxFilename.Text & ".csv"
                     Call Me.ExportToCsv(strDelimiter, strFileType, Me.bColumnHeadings)
                 End If
 
