@@ -97,9 +97,9 @@ namespace SolveVel.Base
             {
                 if (Object.Equals(value, _source) == false)
                 {
-                    ProfileBeforeEventArgs e = new ProfileBeforeSourceChangeEventArgs(this);
-                    ((ProfileBeforeSourceChangeEventArgs)e).OldSource = _source;
-                    ((ProfileBeforeSourceChangeEventArgs)e).NewSource = value;
+                    ProfileBeforeSourceChangeEventArgs e = new ProfileBeforeSourceChangeEventArgs(this);
+                    e.OldSource = _source;
+                    e.NewSource = value;
 
                     NotifyProfileBeforeSourceChange(e);
 
@@ -111,8 +111,8 @@ namespace SolveVel.Base
 
                     if (_source != null) { _source.Profile = this; }
 
-                    ProfileEventArgs a = new ProfileAfterSourceChangeEventArgs(this);
-                    ((ProfileAfterSourceChangeEventArgs)a).NewSource = _source;
+                    ProfileAfterSourceChangeEventArgs a = new ProfileAfterSourceChangeEventArgs(this);
+                    a.NewSource = _source;
 
                     NotifyProfileAfterSourceChange(a);
                 }
@@ -195,11 +195,11 @@ namespace SolveVel.Base
 
                 if (cc != null && cc.Length > 0)
                 {
-                    mail.CC.Add(Convert.ToString(cc));
+                    mail.CC.Add(cc);
                 }
                 if (bcc != null && bcc.Length > 0)
                 {
-                    mail.Bcc.Add(Convert.ToString(bcc));
+                    mail.Bcc.Add(bcc);
                 }
 
                 mail.Subject = subject;

@@ -50,7 +50,7 @@ namespace SolveVel.Base.Export
 
         public IEnumerator<ExportDestinationInfo> GetEnumerator()
         {
-            return (IEnumerator<ExportDestinationInfo>)this.destinations.GetEnumerator();
+            return this.destinations.GetEnumerator();
         }
 
         #endregion
@@ -59,7 +59,7 @@ namespace SolveVel.Base.Export
 
         IEnumerator IEnumerable.GetEnumerator()
         {
-            return (IEnumerator)this.destinations.GetEnumerator();
+            return this.destinations.GetEnumerator();
         }
 
         #endregion
