@@ -32,7 +32,7 @@ namespace SolveVel.Base
 
             using (StreamManager mgr = new StreamManager(_session.SessionContext))
             {
-                var streams = mgr.FindStreams("OMProfile.%" , "%" + Convert.ToChar('"') + "Name" + Convert.ToChar('"') + ":" + Convert.ToChar('"') + name + Convert.ToChar('"') + "," + Convert.ToChar('"') + "Description" + Convert.ToChar('"') + "%");
+                var streams = mgr.FindStreams("OMProfile.%" , "%\"Name\":\"" + name + "\",\"Description\"%");
             
                 List<ProfileInfo> infos = new List<ProfileInfo>();               
 
@@ -77,7 +77,7 @@ namespace SolveVel.Base
 
             using (StreamManager mgr = new StreamManager(_session.SessionContext))
             {
-                var streams = mgr.FindStreams("OMProfile.%", "%" + Convert.ToChar('"') + "Name" + Convert.ToChar('"') + ":" + Convert.ToChar('"') + name + Convert.ToChar('"') + "%" );
+                var streams = mgr.FindStreams("OMProfile.%", "%\"Name\":\"" + name + "\"%" );
                 List<ProfileInfo> infos = new List<ProfileInfo>();
 
                 foreach (DBTextStream s in streams)
