@@ -80,11 +80,11 @@ namespace SolveVel.Base.Export
                         // Several mappings with the same name are all kept and each takes the next
                         // number, so later fields shift up; e.g. two "ID" mappings take 1 and 2
                         // and the next field gets 3.
-                        foreach (ExportFieldMapInfo newParameter in currentFieldMapping.ToList()
+                        foreach (ExportFieldMapInfo existingMap in currentFieldMapping.ToList()
                                                                                        .Where(f => f.Name.ToUpper() == sourceField.Name.ToUpper()))
                         {
-                            newParameter.Number = i;
-                            destination.Add(newParameter);
+                            existingMap.Number = i;
+                            destination.Add(existingMap);
                             i++;
                         }
                     }
