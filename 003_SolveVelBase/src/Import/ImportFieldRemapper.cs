@@ -28,7 +28,7 @@ namespace SolveVel.Base.Import
         {
             List<FieldMapInfoBase> newMap = new List<FieldMapInfoBase>();
 
-            //Step 1 : Clear Mapping ? 
+            //Clear Mapping ? 
 
             if (_options.ClearExisting)
             {
