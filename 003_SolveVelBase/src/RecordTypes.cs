@@ -279,7 +279,7 @@ namespace SolveVel.Base
         RecordType_Participant_Guest_Email_IsPrimary = 253,
         RecordType_Participant_Guest_Email_IsInactive = 254,
         /// <summary>
-        /// An event record; 255 is now the highest value in use.
+        /// An event record; 255 is the highest value in use.
         /// </summary>
         Event = 255
     }
