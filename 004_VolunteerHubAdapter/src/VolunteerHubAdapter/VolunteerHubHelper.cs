@@ -185,7 +185,7 @@ namespace VolunteerHubAdapter
                 //Add the authentication headers
                 req.Headers.Add(_headers);
 
-                    VolunteerHubAdapter.Models.User users = null;
+                    VolunteerHubAdapter.Models.User user = null;
                 
                 //Read the response stream
                 using (HttpWebResponse response = req.GetResponse() as HttpWebResponse)
@@ -195,12 +195,12 @@ namespace VolunteerHubAdapter
                     // AnswerConverter picks the concrete FormAnswer subclass for each answer.
                     // Without it, answers would deserialize as the base FormAnswer and lose their
                     // values.
-                    users = JsonConvert.DeserializeObject(reader.ReadToEnd(),
+                    user = JsonConvert.DeserializeObject(reader.ReadToEnd(),
                         typeof (VolunteerHubAdapter.Models.User),
                         new AnswerConverter()
                         ) as VolunteerHubAdapter.Models.User;
                 }
-            return users;
+            return user;
         }
 
         /// <summary>
