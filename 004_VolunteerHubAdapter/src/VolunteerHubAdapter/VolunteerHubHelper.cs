@@ -356,12 +356,9 @@ namespace VolunteerHubAdapter
         /// <returns>True of false depending if we were able to read organization.</returns>
         public bool TestConnection()
         {
-            bool connectionTest = false;
             // A null Name counts as connected; only an empty Name fails. Network errors are thrown
             // rather than returned as false.
-            connectionTest = (Organization != null && Organization.Name != String.Empty);
-
-            return connectionTest;
+            return Organization != null && Organization.Name != String.Empty;
         }
 
         public void Dispose()
