@@ -192,8 +192,7 @@ namespace VolunteerHubAdapter
 
         public override void SetProfileMapping()
         {
-            var profile = (ImportProfileBase)Profile;
-            FieldHelper.SetDefaultFieldMapping(profile);
+            FieldHelper.SetDefaultFieldMapping(ImportProfile);
         }
 
         public void Dispose()
